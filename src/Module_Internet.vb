@@ -74,7 +74,10 @@ Public Module Module_Internet
                 my_MsgBox(my_Text, MessageBoxIcon.Information, False)
             Else
                 my_TrayIcon.Visible = True
-                my_TrayIcon.ShowBalloonTip(10000, PRG_Name, my_Text, ToolTipIcon.Info)
+                my_TrayIcon.BalloonTipIcon = ToolTipIcon.Info
+                my_TrayIcon.BalloonTipTitle = PRG_Name
+                my_TrayIcon.BalloonTipText = my_Text
+                my_TrayIcon.ShowBalloonTip(10000)
             End If
         End If
 

@@ -1,6 +1,7 @@
 #!/usr/bin/env python3
-"""Stand-in for the program's web site and its usage-stats service, for runs and tests on this
-machine. It listens on 127.0.0.1 only and serves:
+"""Stand-in for the program's web site and its usage-stats service.
+
+For runs and tests on this machine. It listens on 127.0.0.1 only and serves:
 
   GET  /version              the latest version, given with --latest
   GET  /md5?version=V        the MD5 of the --release file when V is the latest version
