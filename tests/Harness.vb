@@ -48,6 +48,11 @@ Public MustInherit Class ProgramTest
     End Function
 
     Private Sub CloseForms()
+        ' Mono leaves a tray icon's balloon open when the icon is disposed, and fails later when
+        ' it finalizes the icon; hiding the icon first closes its balloon.
+        For Each my_Form As Form_Main In Application.OpenForms.OfType(Of Form_Main).ToList
+            my_Form.HDDLED.Visible = False
+        Next
         For Each my_Form As Form In Application.OpenForms.Cast(Of Form).ToList
             my_Form.Dispose()
         Next
