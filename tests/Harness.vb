@@ -23,8 +23,8 @@ Public MustInherit Class ProgramTest
         End If
         ' Settings saved before the program starts need its name.
         Init_PRG_Data(Application.ExecutablePath)
-        Registry.CurrentUser.DeleteSubKeyTree("Software\Free HDD LED", False)
-        Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run").DeleteValue("Free HDD LED", False)
+        Registry.CurrentUser.DeleteSubKeyTree("Software\" & PRG_Name, False)
+        Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run").DeleteValue(PRG_Name, False)
         PRG_Exit = False
         PRG_Donate_Last_State = ""
     End Sub
