@@ -495,7 +495,7 @@ Public Class Form_Main
     End Sub
 
     '' Systray icon click
-    Private Sub HDDLED_MouseClick(sender As Object, e As MouseEventArgs) Handles HDDLED.Click
+    Private Sub HDDLED_MouseClick(sender As Object, e As MouseEventArgs) Handles HDDLED.MouseClick
         If e.Button = MouseButtons.Left Then
 
             If GLB_FRM_Main_Visible Then

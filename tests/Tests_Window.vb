@@ -92,11 +92,16 @@ Public Class Tests_Window
         Assert.False(OnScreen(my_Form))
         Assert.Equal("Y", Setting("minimizedTray"))
 
-        GetType(NotifyIcon).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(my_Form.HDDLED, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        ' A real click reaches the icon as MouseUp, which raises Click with no mouse data, then MouseClick.
+        Dim my_Click = Sub(my_Button As MouseButtons) GetType(NotifyIcon).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(my_Form.HDDLED, {New MouseEventArgs(my_Button, 1, 0, 0, 0)})
+        my_Click(MouseButtons.Left)
         Assert.True(OnScreen(my_Form))
         Assert.Equal("N", Setting("minimizedTray"))
+        my_Click(MouseButtons.Right)
+        Assert.True(OnScreen(my_Form))
+        my_Click(MouseButtons.Left)
+        Assert.False(OnScreen(my_Form))
 
-        my_Form.ToolStripMenuItem_Hide.PerformClick()
         my_Form.ToolStripMenuItem_HideSysTray.PerformClick()
         Assert.False(my_Form.HDDLED.Visible)
         Assert.True(OnScreen(my_Form))
