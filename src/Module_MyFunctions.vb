@@ -99,7 +99,7 @@ Public Module Module_MyFunctions
             If my_RegKey.GetValue(PRG_Name) IsNot Nothing Then
                 my_RegKey.DeleteValue(PRG_Name)
             Else
-                my_RegKey.SetValue(PRG_Name, """" & Application.ExecutablePath & """")
+                my_RegKey.SetValue(PRG_Name, """" & Reflection.Assembly.GetExecutingAssembly().Location & """")
             End If
         End Using
 

@@ -140,7 +140,7 @@ Public Class Tests_Window
         Dim my_Run = Function() Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run").GetValue(PRG_Name)
 
         my_Form.ToolStripMenuItem_Autostart.PerformClick()
-        Assert.Equal("""" & Application.ExecutablePath & """", my_Run())
+        Assert.Equal("""" & GetType(Form_Main).Assembly.Location & """", my_Run())
         my_Form = RestartProgram()
         Assert.True(my_Form.ToolStripMenuItem_Autostart.Checked)
 
