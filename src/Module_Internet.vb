@@ -125,9 +125,21 @@ Public Module Module_Internet
 
         PRG_Donate = PRG_Donate_Last_State <> "Y" AndAlso (Now - Date.Parse(my_FirstStart)).TotalDays > my_Days
 
-        If PRG_Donate Then
-            Form_Main.PB_PayPal.Visible = True
-            Form_Main.PB_PayPal.BringToFront()
+        ' The reminder goes right after the last drive, and the strip, sized to its drives by
+        ' initDrives, grows by it; once only, as the stats phase asks again while it shows.
+        If PRG_Donate AndAlso Not Form_Main.PB_PayPal.Visible Then
+            With Form_Main
+                If DAT_VerticalDrives Then
+                    .PB_PayPal.Location = New Point(0, .MaximumSize.Height)
+                    .MaximumSize = New Size(Math.Max(.MaximumSize.Width, .PB_PayPal.Width), .MaximumSize.Height + .PB_PayPal.Height)
+                Else
+                    .PB_PayPal.Location = New Point(.MaximumSize.Width, 0)
+                    .MaximumSize = New Size(.MaximumSize.Width + .PB_PayPal.Width, Math.Max(.MaximumSize.Height, .PB_PayPal.Height))
+                End If
+                .Size = .MaximumSize
+                .PB_PayPal.Visible = True
+                .PB_PayPal.BringToFront()
+            End With
         End If
     End Sub
 

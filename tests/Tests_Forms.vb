@@ -19,6 +19,7 @@ Public Class Tests_Forms
         StartWeb(Version)
         Config_Save("firstStart", Today.AddDays(-PRG_Donate_Days - 1).ToString("yyyy-MM-dd"), "", False, False)
         Dim my_Form = StartProgram()
+        Dim my_Width = my_Form.Width
         Mouse(my_Form.PB_PayPal, "OnClick")
         Dim my_Donate = Application.OpenForms.OfType(Of Form_Donate).Single
 
@@ -33,6 +34,7 @@ Public Class Tests_Forms
         Assert.Equal("Y", PRG_Donate_Last_State)
         Assert.Equal("donor@example.com", Setting("donateEmail"))
         Assert.False(my_Form.PB_PayPal.Visible)
+        Assert.Equal(my_Width - my_Form.PB_PayPal.Width, my_Form.Width)
     End Sub
 
 End Class

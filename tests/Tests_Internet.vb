@@ -48,7 +48,7 @@ Public Class Tests_Internet
     End Sub
 
     <Fact>
-    Public Sub Donation_AnUnregisteredCopy_ShowsItsReminderAfterTheGraceDays()
+    Public Sub Donation_AnUnregisteredCopy_ShowsItsReminderInsideTheStripAfterTheGraceDays()
         StartWeb(Version)
         Config_Save("firstStart", Today.AddDays(-PRG_Donate_Days - 1).ToString("yyyy-MM-dd"), "", False, False)
 
@@ -56,6 +56,15 @@ Public Class Tests_Internet
 
         Assert.Equal("N", PRG_Donate_Last_State)
         Assert.True(my_Form.PB_PayPal.Visible)
+        Assert.True(my_Form.ClientRectangle.Contains(my_Form.PB_PayPal.Bounds))
+        Dim my_Size = my_Form.Size
+        Donate_Check(PRG_Donate_Days)
+        Assert.Equal(my_Size, my_Form.Size)
+
+        my_Form.ToolStripMenuItem_DrivesVertical.PerformClick()
+        my_Form = RestartProgram()
+        Assert.True(my_Form.PB_PayPal.Visible)
+        Assert.True(my_Form.ClientRectangle.Contains(my_Form.PB_PayPal.Bounds))
     End Sub
 
     <Fact>
