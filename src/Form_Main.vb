@@ -1126,6 +1126,9 @@ Public Class Form_Main
                         HDDLED.ShowBalloonTip(120000)
                     End If
 
+                ElseIf my_Warning = "" Then
+                    ' No drive is low any more, so the next low-space condition is announced again.
+                    HDD_FDS_LastWarning = ""
                 End If
 
             End If
