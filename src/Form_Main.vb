@@ -749,6 +749,7 @@ Public Class Form_Main
                                 ' instance, such as "C:". If that fails, the Catch skips the drive
                                 ' and it is left out of my_driveList.
                                 Dim myvalue As Single = pCounterR.RawValue
+                                pCounterR.Dispose()
 
                                 my_driveList = my_driveList & Drive.Name
 
@@ -827,6 +828,12 @@ Public Class Form_Main
                             sDrive.pTSMenu = Nothing
                         End If
 
+                        If sDrive.pCounterR IsNot Nothing Then
+
+                            sDrive.pCounterR.Dispose()
+                            sDrive.pCounterW.Dispose()
+                        End If
+
                     Next
                 End If
 
@@ -870,6 +877,7 @@ Public Class Form_Main
                         ' throws before the ReDim, so it gets no slot and no menu item, and its
                         ' message goes to str_Errors.
                         Dim myvalue As Single = pCounterR.RawValue
+                        pCounterR.Dispose()
 
                         ''increase 
                         ReDim Preserve PRV_PCounter(HDDno)
