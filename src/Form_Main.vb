@@ -1041,6 +1041,9 @@ Public Class Form_Main
                 End If
                 Call my_MsgBox("The application will close. Please fix this error and execute again the software.", MessageBoxIcon.Information, False)
                 Call GA_Report_ERR(str_Errors)
+                ' End program, as the message says, whichever caller asked for the rebuild
+                PRG_Exit = True
+                Application.Exit()
                 Return False
             End If
 
