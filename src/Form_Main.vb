@@ -1003,9 +1003,9 @@ Public Class Form_Main
                                     ' three drives at normal size give 2*31+30 = 92 by 18
                                     ' horizontally, or 18 by 2*35+40 = 110 vertically.
                                     ' setFormLocation then sizes the form to this.
-                                    Me.MaximumSize = New Point(18 * DAT_Big_LED, (HDDcnt * (35 * DAT_Big_LED)) + (40 * DAT_Big_LED) + DriveLetAdjust)
+                                    Me.MaximumSize = New Size(18 * DAT_Big_LED, (HDDcnt * (35 * DAT_Big_LED)) + (40 * DAT_Big_LED) + DriveLetAdjust)
                                 Else
-                                    Me.MaximumSize = New Point((HDDcnt * (31 * DAT_Big_LED)) + (30 * DAT_Big_LED) + DriveLetAdjust, 18 * DAT_Big_LED)
+                                    Me.MaximumSize = New Size((HDDcnt * (31 * DAT_Big_LED)) + (30 * DAT_Big_LED) + DriveLetAdjust, 18 * DAT_Big_LED)
                                 End If
 
                                 HDDcnt += 1
