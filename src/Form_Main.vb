@@ -478,7 +478,7 @@ Public Class Form_Main
 
         ' End program
         PRG_Exit = True
-        [Dispose]()
+        Dispose()
         Me.Close()
 
     End Sub
@@ -537,7 +537,7 @@ Public Class Form_Main
 
                 Else
                     '' HDD Informations
-                    Dim myDrive As New System.IO.DriveInfo((sender.Tag))
+                    Dim myDrive As New System.IO.DriveInfo(sender.Tag)
 
                     ' DriveInfo can throw for a drive removed since the last scan; the Catch then
                     ' leaves the tooltip unchanged.
@@ -936,8 +936,7 @@ Public Class Form_Main
                                     .pLabelHDD.Size = New Size(11 * DAT_Big_LED, 16 * DAT_Big_LED)
                                 End If
 
-                                Dim my_newFont As New Font(.pLabelHDD.Font.FontFamily, .pLabelHDD.Font.Size * DAT_Big_LED, .pLabelHDD.Font.Style)
-                                .pLabelHDD.Font = my_newFont
+                                .pLabelHDD.Font = New Font(.pLabelHDD.Font.FontFamily, .pLabelHDD.Font.Size * DAT_Big_LED, .pLabelHDD.Font.Style)
 
                                 .pLabelHDD.Text = my_DiskLetterU
                                 .pLabelHDD.TextAlign = ContentAlignment.MiddleCenter
