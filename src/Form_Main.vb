@@ -407,7 +407,7 @@ Public Class Form_Main
             '' Check Reader or Writer
             Timer_LED.Enabled = False
 
-            Dim HDD_Read As Integer = 1
+            Dim HDD_IconIndex As Integer = 1
             Dim HDD_Read_Flag As Integer = 0
             Dim HDD_Write_Flag As Integer = 0
 
@@ -420,24 +420,24 @@ Public Class Form_Main
                         ' never cleared inside the loop, so the tray icon shows activity if any
                         ' monitored drive read or wrote. Example: C: reading and D: writing gives
                         ' 3 and 5 on the strip and 7 in the tray.
-                        HDD_Read = 1
+                        HDD_IconIndex = 1
                         ' A rate counter's NextValue is computed against the previous sample, so
                         ' the first call after the counters are recreated returns 0 and every LED
                         ' shows idle for one tick.
                         If .pCounterR.NextValue <> 0 Then
-                            HDD_Read += 2
+                            HDD_IconIndex += 2
                             HDD_Read_Flag = 2
                         End If
 
                         If .pCounterW.NextValue <> 0 Then
-                            HDD_Read += 4
+                            HDD_IconIndex += 4
                             HDD_Write_Flag = 4
                         End If
 
 
                         ' LED images are updated only while the strip is shown.
                         If GLB_FRM_Main_Visible Then
-                            .pImage.Image = HDD_IconsBMP(HDD_Read)
+                            .pImage.Image = HDD_IconsBMP(HDD_IconIndex)
                         End If
                     End If
                 End With
