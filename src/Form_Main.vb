@@ -558,7 +558,7 @@ Public Class Form_Main
     End Sub
 
     '' Show form Donate
-    Private Sub PB_PayPal_MouseClick(sender As Object, e As MouseEventArgs) Handles PB_PayPal.Click
+    Private Sub PB_PayPal_Click(sender As Object, e As EventArgs) Handles PB_PayPal.Click
 
         Form_Donate.Show()
 
